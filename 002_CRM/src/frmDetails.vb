@@ -161,7 +161,7 @@ L0:
 L1:
         MsgBox(Err.Description)
         mSaved = False
-        GoTo L0
+        Resume L0
 	End Sub
 	
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click

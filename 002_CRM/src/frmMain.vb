@@ -156,7 +156,7 @@ CleanUp:
 		
 ErrorHandler: 
 		MsgBox(Err.Description)
-		GoTo CleanUp
+		Resume CleanUp
 		
 	End Sub
 	
