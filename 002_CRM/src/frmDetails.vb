@@ -172,6 +172,19 @@ L1:
 		Me.Close()
 	End Sub
 	
+    Private Sub frmDetails_Closing(ByVal eventSender As System.Object, ByVal eventArgs As System.ComponentModel.CancelEventArgs)
+		' Unsaved edits are offered for saving; the dialog stays open on Cancel or a failed save.
+		If mModified Then
+			Select Case MsgBox("¿Desea guardar los cambios?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
+				Case MsgBoxResult.Yes
+					cmdSave_Click(cmdSave, New System.EventArgs())
+					eventArgs.Cancel = Not mSaved
+				Case MsgBoxResult.Cancel
+					eventArgs.Cancel = True
+			End Select
+		End If
+	End Sub
+	
     Private Sub txtNombre_TextChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles txtNombre.TextChanged
 		PendingChanges(True)
 	End Sub
