@@ -71,6 +71,9 @@ Friend Class frmMain
 			
 		End If
 		
+		' Disposing the closed dialog frees the message boxes it owns, whose finalizers would
+		' otherwise lay out its controls under Mono after their fonts are gone.
+		frmDetails.DefInstance.Dispose()
 		' Clearing the default instance makes the next DefInstance access build a fresh dialog.
 		frmDetails.DefInstance = Nothing
 		
@@ -94,6 +97,7 @@ Friend Class frmMain
 			
 			
 		End If
+		frmDetails.DefInstance.Dispose()
 		frmDetails.DefInstance = Nothing
 		
 	End Sub
