@@ -231,7 +231,8 @@ Public Class CRMTests
     Public Sub Closing_WithUnsavedEdits_AsksAndYesSaves()
         Seed("Avería|Zoe|Ruiz|")
         Start()
-        ' Cancel keeps the dialog open, and so does Yes when the save fails.
+        ' Cancel keeps the dialog open, and so does Yes when the save fails; No closes
+        ' without saving in Save_WithoutTituloOrAnyName_AsksForTheDataAndWritesNothing.
         Expect(Details(Sub(Dialog)
                            Dialog.txtNombre.Text = "Ana"
                            Dialog.OKButton.PerformClick()
@@ -252,19 +253,5 @@ Public Class CRMTests
         Assert.Equal({"¿Desea guardar los cambios?", "¿Desea guardar los cambios?", "Introduzca los datos necesarios", "¿Desea guardar los cambios?"}, Messages)
         Assert.Equal("1|Queja|Ana|Ruiz|", Rows())
         Assert.Equal("Ana  Ruiz", Listed())
-    End Sub
-
-    <Fact>
-    Public Sub Closing_WithUnsavedEdits_NoLeavesTheRow()
-        Seed("Avería|Zoe|Ruiz|")
-        Start()
-        Expect(Details(Sub(Dialog)
-                           Dialog.txtNombre.Text = "Ana"
-                           Dialog.OKButton.PerformClick()
-                       End Sub),
-               Answer(DialogResult.No))
-        Edit(0)
-        Assert.Equal("1|Avería|Zoe|Ruiz|", Rows())
-        Assert.Equal("Zoe  Ruiz", Listed())
     End Sub
 End Class
