@@ -136,7 +136,7 @@ Friend Class frmMain
 			mCasos(i).Nombre = rst.Fields("Nombre").Value & ""
 			mCasos(i).Apellidos = rst.Fields("Apellidos").Value & ""
 			mCasos(i).Caso = rst.Fields("Caso").Value & ""
-			mCasos(i).Descripcion = rst.Fields("Descripcion").Value
+			mCasos(i).Descripcion = rst.Fields("Descripcion").Value & ""
 			
 			VB6.SetItemData(lstMain, lstMain.Items.Add(mCasos(i).Nombre & "  " & mCasos(i).Apellidos), i)
 			

@@ -51,7 +51,7 @@ Public Class CRMTests
     End Function
 
     Private Sub Seed(ByVal ParamArray Casos() As String)
-        ' Each case is "Caso|Nombre|Apellidos|Descripcion".
+        ' Each case is "Caso|Nombre|Apellidos|Descripcion"; a missing Descripcion is stored as Null.
         Using Connection As New SqliteConnection("Data Source=crm.mdb")
             Connection.Open()
             For Each Caso In Casos
@@ -59,6 +59,7 @@ Public Class CRMTests
                     For Each Value In Caso.Split("|"c)
                         Insert.Parameters.Add(New SqliteParameter With {.Value = Value})
                     Next
+                    If Insert.Parameters.Count = 3 Then Insert.Parameters.Add(New SqliteParameter With {.Value = DBNull.Value})
                     Insert.ExecuteNonQuery()
                 End Using
             Next
@@ -100,8 +101,11 @@ Public Class CRMTests
         Assert.False(Main.cmdDetails.Enabled)
         Main.Dispose()
 
-        Seed("Avería|Zoe|Ruiz|", "Factura|Ana|López|", "Queja|Marta|Gil|")
+        ' Ana's Descripcion is Null; a load error would be answered and listed in Messages.
+        Seed("Avería|Zoe|Ruiz|", "Factura|Ana|López", "Queja|Marta|Gil|")
+        Expect(Answer(DialogResult.OK))
         Start()
+        Assert.Empty(Messages)
         Assert.Equal("Ana  López;Marta  Gil;Zoe  Ruiz", Listed())
         Assert.Equal(0, Main.lstMain.SelectedIndex)
         Assert.True(Main.cmdDetails.Enabled)
