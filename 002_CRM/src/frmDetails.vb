@@ -89,9 +89,6 @@ Friend Class frmDetails
         cn = New ADODB.Connection
         rs = New ADODB.Recordset
 
-        ' This is cleared first, so the dialog reports a save only when the latest attempt
-        ' succeeded.
-        mSaved = False
         ' A title is required, plus either a first name or surnames. Text that is only whitespace
         ' counts as empty.
         If (Trim(txtNombre.Text) = "" And Trim(txtApellidos.Text) = "") Or Trim(txtTitulo.Text) = "" Then
@@ -160,7 +157,6 @@ L0:
         Exit Sub
 L1:
         MsgBox(Err.Description)
-        mSaved = False
         Resume L0
 	End Sub
 	
@@ -178,7 +174,7 @@ L1:
 			Select Case MsgBox("¿Desea guardar los cambios?", MsgBoxStyle.YesNoCancel Or MsgBoxStyle.Question)
 				Case MsgBoxResult.Yes
 					cmdSave_Click(cmdSave, New System.EventArgs())
-					eventArgs.Cancel = Not mSaved
+					eventArgs.Cancel = mModified
 				Case MsgBoxResult.Cancel
 					eventArgs.Cancel = True
 			End Select

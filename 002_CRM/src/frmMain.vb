@@ -94,6 +94,7 @@ Friend Class frmMain
 			Item = lstMain.Items.Add(mCasos(i).Nombre & "  " & mCasos(i).Apellidos)
 			VB6.SetItemData(lstMain, Item, i)
 			lstMain.SelectedIndex = Item
+			cmdDetails.Enabled = True
 			
 			
 		End If
