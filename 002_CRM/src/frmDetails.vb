@@ -85,7 +85,7 @@ Friend Class frmDetails
         Dim cn As ADODB.Connection
         Dim cmd As ADODB.Command
         Dim strSQL As String
-        On Error GoTo L1
+        On Error GoTo ErrorHandler
         cn = New ADODB.Connection
         rs = New ADODB.Recordset
 
@@ -137,8 +137,8 @@ Friend Class frmDetails
         End If
 
 
-        ' This is reached only after the database write succeeded, because any error jumps to L1
-        ' first.
+        ' This is reached only after the database write succeeded, because any error jumps to
+        ' ErrorHandler first.
         mCaso.Nombre = txtNombre.Text
         mCaso.Apellidos = txtApellidos.Text
         mCaso.Caso = txtTitulo.Text
@@ -147,7 +147,7 @@ Friend Class frmDetails
         PendingChanges(False)
         mSaved = True
 ' Cleanup ignores its own errors. On the update path rs was never opened, so closing it fails.
-L0:
+CleanUp:
         On Error Resume Next
         cn.Close()
         rs.Close()
@@ -155,9 +155,9 @@ L0:
         cn = Nothing
         rs = Nothing
         Exit Sub
-L1:
+ErrorHandler:
         MsgBox(Err.Description)
-        Resume L0
+        Resume CleanUp
 	End Sub
 	
     Private Sub OKButton_Click(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles OKButton.Click
